@@ -55,7 +55,7 @@ Partial Class navigation_hosts
             ' The height leaves room for the page chrome. For example, BrowserHeight 900 and
             ' LogoHeight 60 give 900 - (111 + 60) = 729.
             If RadTreeView1.Nodes.Count <> "1" Then ' Will only have one node when an error is encountered
-                RadTreeView1.Height = Session("BrowserHeight") - CInt(111 + Session("LogoHeight"))
+                RadTreeView1.Height = CInt(Session("BrowserHeight") - CInt(111 + Session("LogoHeight")))
             End If
 
             If Request.QueryString("ViewHostFolder") = "true" Then
@@ -86,7 +86,7 @@ Partial Class navigation_hosts
 
         Else
             If RadTreeView1.Nodes.Count <> "1" Then 'Will only have one node when an error is encountered
-                RadTreeView1.Height = Session("BrowserHeight") - CInt(111 + Session("LogoHeight"))
+                RadTreeView1.Height = CInt(Session("BrowserHeight") - CInt(111 + Session("LogoHeight")))
             End If
 
         End If
@@ -316,7 +316,7 @@ Partial Class navigation_hosts
 
                 If (Not node Is Nothing) Then
                     node.Selected = True
-                    Dim scriptText As String = "NavigateToHost('" & sCombinedLeafID & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
+                    Dim scriptText As String = "NavigateToHost('" & Passwordstate.Crypto.XOREncryption("9119", iLeafNode.ToString()) & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
                     ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
                 End If
             End If
@@ -525,7 +525,7 @@ Partial Class navigation_hosts
 
                 If (Not node Is Nothing) Then
                     node.Selected = True
-                    Dim scriptText As String = "NavigateToHost('" & sCombinedLeafID & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
+                    Dim scriptText As String = "NavigateToHost('" & Passwordstate.Crypto.XOREncryption("9119", iLeafNode.ToString()) & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
                     ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
                 End If
             End If
