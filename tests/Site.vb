@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.IO
 Imports System.Net.Http
 Imports System.Text.RegularExpressions
@@ -90,6 +91,16 @@ Public Class Site
     End Function
 
     ''' <summary>The values of the selected nodes.</summary>
+    ''' <summary>Whether node takes the script text as JavaScript.</summary>
+    Public Shared Function Parses(script As String) As Boolean
+        Dim file As String = Path.GetTempFileName() & ".js"
+        IO.File.WriteAllText(file, script)
+        Using node As Process = Process.Start(New ProcessStartInfo("node", "--check " & file) With {.UseShellExecute = False})
+            node.WaitForExit()
+            Return node.ExitCode = 0
+        End Using
+    End Function
+
     Public Shared Function Selected(page As String) As String
         Return String.Join(",", Tree(page).Descendants("li").Where(Function(li) li.@class.Contains("rtSelected")).Select(Function(li) li.@<data-value>))
     End Function

@@ -1,5 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
 Imports System.Text.RegularExpressions
 Imports Xunit
 
@@ -107,12 +105,7 @@ Public Class TreeTests
         Dim page As String = New Site().Get("?PerformSearch=it's%20""quoted""")
         Dim script As String = Regex.Match(page, "<script type=""text/javascript"">\s*//.*?</script>", RegexOptions.Singleline).Value
         Assert.Contains("function NavigateToHost(", script)
-        Dim file As String = Path.GetTempFileName() & ".js"
-        IO.File.WriteAllText(file, script.Substring(script.IndexOf(">"c) + 1).Replace("</script>", ""))
-        Using node As Process = Process.Start(New ProcessStartInfo("node", "--check " & file) With {.UseShellExecute = False})
-            node.WaitForExit()
-            Assert.Equal(0, node.ExitCode)
-        End Using
+        Assert.True(Site.Parses(script.Substring(script.IndexOf(">"c) + 1).Replace("</script>", "")))
     End Sub
 
 End Class
