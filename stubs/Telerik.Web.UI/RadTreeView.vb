@@ -59,6 +59,16 @@ Namespace Telerik.Web.UI
             End Get
         End Property
 
+        ''' <summary>The nodes of the collection and all their descendants, depth first.</summary>
+        Friend Function AllNodes() As IList(Of RadTreeNode)
+            Dim all As New List(Of RadTreeNode)
+            For Each node As RadTreeNode In Me
+                all.Add(node)
+                all.AddRange(node.Nodes.AllNodes())
+            Next
+            Return all
+        End Function
+
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As RadTreeNode)
             MyBase.InsertItem(index, item)
             item.Owner = Me
@@ -113,7 +123,7 @@ Namespace Telerik.Web.UI
             End Get
             Set(ByVal value As Boolean)
                 If value AndAlso TreeView IsNot Nothing Then
-                    For Each node As RadTreeNode In TreeView.AllNodes()
+                    For Each node As RadTreeNode In TreeView.Nodes.AllNodes()
                         node._selected = False
                     Next
                 End If
@@ -123,12 +133,7 @@ Namespace Telerik.Web.UI
 
         ''' <summary>All descendants, depth first.</summary>
         Public Function GetAllNodes() As IList(Of RadTreeNode)
-            Dim all As New List(Of RadTreeNode)
-            For Each child As RadTreeNode In Nodes
-                all.Add(child)
-                all.AddRange(child.GetAllNodes())
-            Next
-            Return all
+            Return Nodes.AllNodes()
         End Function
 
         Public Sub Remove()
@@ -197,18 +202,9 @@ Namespace Telerik.Web.UI
         Public Property OnClientNodeClicked As String = ""
         Public Property OnClientNodeDropping As String = ""
 
-        Friend Function AllNodes() As IList(Of RadTreeNode)
-            Dim all As New List(Of RadTreeNode)
-            For Each node As RadTreeNode In Nodes
-                all.Add(node)
-                all.AddRange(node.GetAllNodes())
-            Next
-            Return all
-        End Function
-
         Public ReadOnly Property SelectedNode As RadTreeNode
             Get
-                Return AllNodes().FirstOrDefault(Function(n) n.Selected)
+                Return Nodes.AllNodes().FirstOrDefault(Function(n) n.Selected)
             End Get
         End Property
 
@@ -220,11 +216,11 @@ Namespace Telerik.Web.UI
         End Property
 
         Public Function FindNodeByValue(ByVal value As String) As RadTreeNode
-            Return AllNodes().FirstOrDefault(Function(n) n.Value = value)
+            Return Nodes.AllNodes().FirstOrDefault(Function(n) n.Value = value)
         End Function
 
         Public Function FindNodeByAttribute(ByVal attributeName As String, ByVal attributeValue As String) As RadTreeNode
-            Return AllNodes().FirstOrDefault(Function(n) n.Attributes(attributeName) = attributeValue)
+            Return Nodes.AllNodes().FirstOrDefault(Function(n) n.Attributes(attributeName) = attributeValue)
         End Function
 
         ''' <summary>
