@@ -55,7 +55,7 @@ Public Class OnDemandTests
         Dim folder As Integer = Site.Add(middle, "Folder", True)
         Dim leaf As Integer = Site.Add(folder, "Host", False)
         Site.Add(0, "Other", True)
-        Site.Execute("UPDATE ""Settings"" SET ""Value"" = @value WHERE ""Name"" = @name", "FolderHostID", folder.ToString())
+        Site.Setting("FolderHostID", folder.ToString())
         Dim browser As New Site()
 
         Dim page As String = browser.PostBack(browser.Get(), "__EVENTTARGET", "RadAjaxManager1", "__EVENTARGUMENT", leaf.ToString())

@@ -83,7 +83,7 @@ Public Class SearchTests
         Site.Reset()
         Dim rsl As Integer = Site.Add(0, "Match one", False)
         Site.Add(0, "Match two", False)
-        Site.Execute("UPDATE ""Settings"" SET ""Value"" = @value WHERE ""Name"" = @name", "RSL_HostID", rsl.ToString())
+        Site.Setting("RSL_HostID", rsl.ToString())
         Dim browser As New Site()
 
         Dim page As String = Search(browser, browser.Get(), "match")

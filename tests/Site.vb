@@ -20,8 +20,12 @@ Public Class Site
         Dim schema As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src", "App_Data", "hosts.sql")
         Execute("DROP TABLE IF EXISTS ""Hosts"", ""HostsTemporaryFolder"", ""FeatureAccess"", ""Settings"";" & File.ReadAllText(schema))
         For i As Integer = 0 To settings.Length - 1 Step 2
-            Execute("UPDATE ""Settings"" SET ""Value"" = @value WHERE ""Name"" = @name", settings(i), settings(i + 1))
+            Setting(settings(i), settings(i + 1))
         Next
+    End Sub
+
+    Public Shared Sub Setting(name As String, value As String)
+        Execute("UPDATE ""Settings"" SET ""Value"" = @value WHERE ""Name"" = @name", name, value)
     End Sub
 
     Public Shared Function Execute(sql As String, Optional name As String = "", Optional value As String = "") As Object

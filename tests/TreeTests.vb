@@ -49,11 +49,10 @@ Public Class TreeTests
 
     <Fact>
     Public Sub PermalinksSelectTheFolderOrTheRoot()
-        Dim folder As Integer
         Site.Reset("HostID", "2")
-        folder = Site.Add(0, "Permalinked", True)
+        Dim folder As Integer = Site.Add(0, "Permalinked", True)
         Site.Add(0, "Selected by HostID", True)
-        Site.Execute("UPDATE ""Settings"" SET ""Value"" = @value WHERE ""Name"" = @name", "PermalinkHostID", folder.ToString())
+        Site.Setting("PermalinkHostID", folder.ToString())
 
         Assert.Equal("2", Site.Selected(New Site().Get()))
         Assert.Equal(folder.ToString(), Site.Selected(New Site().Get("?ViewHostFolder=true")))
@@ -74,7 +73,7 @@ Public Class TreeTests
         Assert.Contains("var HostFolderPermissions = 'True'", page)
         Assert.Null(Site.Node(page, folder).@<data-allowdrag>)
 
-        Site.Execute("UPDATE ""Settings"" SET ""Value"" = 'True' WHERE ""Name"" = 'PassiveNode'")
+        Site.Setting("PassiveNode", "True")
         page = New Site().Get()
         Assert.Contains("data-enabledraganddrop=""false""", page)
         Assert.Contains("data-enabledraganddropbetweennodes=""false""", page)
