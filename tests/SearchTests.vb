@@ -99,13 +99,18 @@ Public Class SearchTests
         Site.Add(0, "Permanent", False)
         Dim folder As Integer = Site.Add(0, "Imported", True, table:="HostsTemporaryFolder")
         Dim match As Integer = Site.Add(folder, "Imported match", False, table:="HostsTemporaryFolder")
+        Dim second As Integer = Site.Add(folder, "Imported match two", False, table:="HostsTemporaryFolder")
+        Site.Setting("RSL_HostID", match.ToString())
         Dim browser As New Site()
 
         Dim page As String = Search(browser, browser.Get(), "match")
 
-        Assert.Equal({"0", folder.ToString(), match.ToString()}, Site.Values(page))
+        Assert.Equal({"0", folder.ToString(), match.ToString(), second.ToString()}, Site.Values(page))
         Assert.Contains("images/folder_tmp.png", Site.Node(page, folder).ToString())
         Assert.Contains("data-enabledraganddrop=""false""", page)
+        ' With several matches the session's RSL host is selected and opened.
+        Assert.Equal(match.ToString(), Site.Selected(page))
+        Assert.Equal("NavigateToHost('" & Crypto.XOREncryption("9119", match.ToString()) & "', 'Imported match');", StartupScript(page))
     End Sub
 
 End Class

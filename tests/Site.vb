@@ -94,7 +94,6 @@ Public Class Site
         Return Tree(page).Descendants("li").Select(Function(li) li.@<data-value>).ToArray()
     End Function
 
-    ''' <summary>The values of the selected nodes.</summary>
     ''' <summary>Whether node takes the script text as JavaScript.</summary>
     Public Shared Function Parses(script As String) As Boolean
         Dim file As String = Path.GetTempFileName() & ".js"
@@ -105,6 +104,7 @@ Public Class Site
         End Using
     End Function
 
+    ''' <summary>The values of the selected nodes.</summary>
     Public Shared Function Selected(page As String) As String
         Return String.Join(",", Tree(page).Descendants("li").Where(Function(li) li.@class.Contains("rtSelected")).Select(Function(li) li.@<data-value>))
     End Function
