@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Jobs J4 and J5, expanding a folder on demand and refreshing the tree to a host, through the site.</summary>
+''' <summary>Expanding a folder on demand and refreshing the tree to a host, through the site.</summary>
 Public Class OnDemandTests
 
     ''' <summary>The markup of the children that a client callback to the tree answers with.</summary>

@@ -2,7 +2,7 @@ Imports System.Text.RegularExpressions
 Imports Passwordstate
 Imports Xunit
 
-''' <summary>Jobs J2 and J3, searching the hosts and clearing the search, through the site.</summary>
+''' <summary>Searching the hosts and clearing the search, through the site.</summary>
 Public Class SearchTests
 
     Private Shared Function Search(browser As Site, page As String, term As String) As String

@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 Imports Xunit
 
-''' <summary>Job J1, showing the hosts tree, through the site as ./run.sh start runs it.</summary>
+''' <summary>Showing the hosts tree, through the site as ./run.sh start runs it.</summary>
 Public Class TreeTests
 
     <Fact>
