@@ -23,7 +23,7 @@ Partial Class navigation_hosts
             'Set up some of our session variables
             Session("TogglePLState") = ""
 
-            ' This must be set before the bind at 345, because BindToDataSet reads
+            ' This must be set before the bind below, because BindToDataSet reads
             ' HostFolderPermissions to decide whether drag and drop stays on.
             Session("HostFolderPermissions") = FeaturePermission.QueryFeaturesAccess("Hosts Folder Permissions", Session("UserID"))
 
