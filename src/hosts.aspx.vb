@@ -101,7 +101,7 @@ Partial Class navigation_hosts
     End Sub
 
     Public Sub BindToDataSet_ShowAllNodes(ByVal treeView As RadTreeView, ByVal HostID As Integer, ByVal FilterCriteria As String)
-        Dim ds As New DataTable()
+        Dim ds As DataTable
         Dim i As Integer = 0
         Dim iCount As Integer = 0
         Dim iFolderCount As Integer = 0
@@ -264,7 +264,6 @@ Partial Class navigation_hosts
         ' return Nothing and are skipped.
         If FilterCriteria <> "" Then
             Dim dsSubFolders As DataTable
-            dsSubFolders = New DataTable
             dsSubFolders = resort(ds, "ParentHostID", "ASC")
 
             For Each row As DataRow In dsSubFolders.Rows
@@ -304,7 +303,7 @@ Partial Class navigation_hosts
                 ' The node text is JavaScript-encoded because it is placed inside a quoted script
                 ' argument.
                 Dim scriptText As String = "NavigateToHost('" & sCombinedLeafID & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
-                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
+                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText, True)
             End If
         Else
             ' When there are zero or several matches and a host is held in RSL_HostID, that host
@@ -317,7 +316,7 @@ Partial Class navigation_hosts
                 If (Not node Is Nothing) Then
                     node.Selected = True
                     Dim scriptText As String = "NavigateToHost('" & Passwordstate.Crypto.XOREncryption("9119", iLeafNode.ToString()) & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
-                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
+                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText, True)
                 End If
             End If
             Session("HostNameForTab") = ""
@@ -348,7 +347,7 @@ Partial Class navigation_hosts
     ''' </summary>
     Public Sub QueryHostsTemporaryFolder(ByVal treeView As RadTreeView, ByVal HostID As Integer, ByVal FilterCriteria As String)
 
-        Dim ds As New DataTable()
+        Dim ds As DataTable
         Dim i As Integer = 0
         Dim iCount As Integer = 0
         Dim iFolderCount As Integer = 0
@@ -479,7 +478,6 @@ Partial Class navigation_hosts
         ' no matching folder beneath it, and no match itself, is removed.
         If FilterCriteria <> "" Then
             Dim dsSubFolders As DataTable
-            dsSubFolders = New DataTable
             dsSubFolders = resort(ds, "ParentHostID", "ASC")
 
             For Each row As DataRow In dsSubFolders.Rows
@@ -515,7 +513,7 @@ Partial Class navigation_hosts
             If (Not node Is Nothing) Then
                 node.Selected = True
                 Dim scriptText As String = "NavigateToHost('" & sCombinedLeafID & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
-                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
+                ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText, True)
             End If
         Else
             If (FilterCriteria <> "" And (iCount = 0 Or iCount > 1)) AndAlso (Session("RSL_HostID") <> "") Then
@@ -526,7 +524,7 @@ Partial Class navigation_hosts
                 If (Not node Is Nothing) Then
                     node.Selected = True
                     Dim scriptText As String = "NavigateToHost('" & Passwordstate.Crypto.XOREncryption("9119", iLeafNode.ToString()) & "', '" & HttpUtility.JavaScriptStringEncode(node.Text) & "');"
-                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText.ToString(), True)
+                    ScriptManager.RegisterStartupScript(Me, Me.GetType(), "CloseWindow", scriptText, True)
                 End If
             End If
             Session("HostNameForTab") = ""
@@ -544,11 +542,7 @@ Partial Class navigation_hosts
 
         'Return the child nodes for the parent node
         'passed as an argument from the database
-        Dim dt As New DataTable()
-
-        dt = Passwordstate.Host.GetHostsFolderChildNodes(parentId)
-
-        Return dt
+        Return Passwordstate.Host.GetHostsFolderChildNodes(parentId)
     End Function
 
     ''' <summary>
@@ -692,10 +686,8 @@ Partial Class navigation_hosts
     ''' </summary>
     Public Shared Function resort(ByVal dt As DataTable, ByVal colName As String, ByVal direction As String) As DataTable
 
-        Dim dtResult As DataTable = Nothing
         dt.DefaultView.Sort = colName & " " & direction
-        dtResult = dt.DefaultView.ToTable()
-        Return dtResult
+        Return dt.DefaultView.ToTable()
 
     End Function
 
